@@ -124,10 +124,9 @@ namespace ds32plus
             // or duplicates a shortcut.
             if (!System.IO.File.Exists(shortcutPath))
             {
-                // The shell object is created late-bound from its class ID, so only the members
+                // The shell object is created late-bound from its ProgID, so only the members
                 // declared on the embedded interfaces can be called on it.
-                Type t = Type.GetTypeFromCLSID(new Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8"));
-                WshShell shell = (WshShell)Activator.CreateInstance(t);
+                WshShell shell = (WshShell)Interaction.CreateObject("WScript.Shell");
                 IWshShortcut shortcut = (IWshShortcut)shell.CreateShortcut(shortcutPath);
                 shortcut.TargetPath = targetPath;
                 string exeDirectory = System.IO.Path.GetDirectoryName(targetPath);
