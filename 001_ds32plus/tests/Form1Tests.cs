@@ -8,38 +8,40 @@ using Xunit;
 
 public class Form1Tests : IDisposable
 {
-    readonly string desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop);
     readonly string work = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
-    readonly List<string> made = new List<string>();
+    readonly string desktop;
+    readonly List<string> beside = new List<string>();
 
     public Form1Tests()
     {
+        // Mono takes the Desktop folder from XDG_DESKTOP_DIR; the Start menu is the working folder.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.Combine(work, "Desktop"));
+        desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop);
         Directory.CreateDirectory(desktop);
-        Directory.CreateDirectory(work);
         Environment.CurrentDirectory = work;
     }
 
     public void Dispose()
     {
-        foreach (string f in made) File.Delete(f);
+        foreach (string f in beside) File.Delete(f);
+        Environment.CurrentDirectory = Path.GetTempPath();
         Directory.Delete(work, true);
     }
 
+    // Puts empty files beside the program, where Form1 looks for them.
     void Beside(params string[] names)
     {
         foreach (string n in names)
         {
             string f = Path.Combine(Application.StartupPath, n);
             File.WriteAllText(f, "");
-            made.Add(f);
+            beside.Add(f);
         }
     }
 
-    string Shortcut(string folder, string exe)
+    static string Shortcut(string folder, string exe)
     {
-        string f = Path.Combine(folder, exe + " Shortcut.lnk");
-        made.Add(f);
-        return f;
+        return Path.Combine(folder, exe + " Shortcut.lnk");
     }
 
     // Runs Form1 as Program does, clicking the given buttons of the dialogs it opens, in turn
@@ -74,14 +76,13 @@ public class Form1Tests : IDisposable
     {
         Beside("test.txt", "Realpole32.exe", "Realpole64.exe", "pole01.ico");
         string link = Shortcut(desktop, "Realpole32");
-        Shortcut(desktop, "Realpole64");
 
         Assert.Equal(new[] { "Success", "Create Start Menu Shortcut" }, Run("OK", "No"));
 
         Assert.Equal(new[] {
             "TargetPath=" + Path.Combine(Application.StartupPath, "Realpole32.exe"),
             "IconLocation=" + Path.Combine(Application.StartupPath, "pole01.ico") }, File.ReadAllLines(link));
-        Assert.False(File.Exists(Path.Combine(desktop, "Realpole64 Shortcut.lnk")));
+        Assert.Equal(new[] { link }, Directory.GetFiles(desktop));
         Assert.Empty(Directory.GetFiles(work));
     }
 
@@ -89,7 +90,6 @@ public class Form1Tests : IDisposable
     public void YesMakesStartMenuShortcutToo()
     {
         Beside("test.txt", "Realpole.exe");
-        Shortcut(desktop, "Realpole");
         string link = Shortcut(Environment.GetFolderPath(Environment.SpecialFolder.StartMenu), "Realpole");
 
         Assert.Equal(new[] { "Success", "Create Start Menu Shortcut", "Success" }, Run("OK", "Yes", "OK"));
@@ -116,10 +116,9 @@ public class Form1Tests : IDisposable
     public void DirectRunShowsErrorAndMakesNoShortcut(string only)
     {
         Beside(only);
-        Shortcut(desktop, "Realpole");
 
         Assert.Equal(new[] { "Direct RunTime Error" }, Run("OK"));
 
-        Assert.False(File.Exists(Path.Combine(desktop, "Realpole Shortcut.lnk")));
+        Assert.Empty(Directory.GetFiles(desktop));
     }
 }
