@@ -13,6 +13,9 @@ namespace stubs
         {
             return new WshShortcut(PathLink);
         }
+
+        // Vtable slot placeholders of the interop interfaces; never called.
+        void WshShell._VtblGap1_4() { }
     }
 
     public class WshShortcut : IWshShortcut
@@ -27,6 +30,12 @@ namespace stubs
         public string IconLocation { get; set; }
 
         public string TargetPath { get; set; }
+
+        void IWshShortcut._VtblGap1_6() { }
+
+        void IWshShortcut._VtblGap2_1() { }
+
+        void IWshShortcut._VtblGap3_5() { }
 
         public void Save()
         {

@@ -18,13 +18,20 @@ namespace IWshRuntimeLibrary
         string FullName { [DispId(0)] [return: MarshalAs(UnmanagedType.BStr)] get; }
 
         /// <summary>
-        /// Dispatch IDs must match the COM object's own, or the call reaches the wrong member.
+        /// Dispatch IDs and vtable slots must match the COM object's own, or the call reaches the wrong
+        /// member; each _VtblGap placeholder holds the slots of members not declared here.
         /// </summary>
+        void _VtblGap1_6();
+
         [DispId(1003)]
         string IconLocation { [DispId(1003)] [return: MarshalAs(UnmanagedType.BStr)] get; [DispId(1003)] [param: In] [param: MarshalAs(UnmanagedType.BStr)] set; }
 
+        void _VtblGap2_1();
+
         [DispId(1005)]
         string TargetPath { [DispId(1005)] [return: MarshalAs(UnmanagedType.BStr)] get; [DispId(1005)] [param: In] [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        void _VtblGap3_5();
 
         [DispId(2001)]
         void Save();

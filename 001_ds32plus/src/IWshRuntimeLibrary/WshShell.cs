@@ -11,6 +11,8 @@ namespace IWshRuntimeLibrary
     [TypeIdentifier]
     public interface WshShell
     {
+        void _VtblGap1_4();
+
         [DispId(1002)]
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object CreateShortcut([In] [MarshalAs(UnmanagedType.BStr)] string PathLink);
