@@ -23,8 +23,7 @@ Public Class Form1
         TextBox1.Text = ""
     End Sub
     Public Shared Function CorrectNetworkPath(path As String) As String
-        Dim path2 As String = Regex.Replace(path, "/", "\")
-        Return path2
+        Return Regex.Replace(path, "/", "\")
     End Function
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         TopMost = True
