@@ -35,10 +35,10 @@ Public Class Form1
         End If
 
         If File.Exists("newreal.ini") Then
-            Dim Msg As String = File.ReadAllText("newreal.ini")
+            Dim SavedPath As String = File.ReadAllText("newreal.ini")
 
             ' Trim drops the line break that WriteLine adds when the path is saved.
-            TextBox1.Text = Msg.Trim
+            TextBox1.Text = SavedPath.Trim
         End If
 
 
@@ -47,23 +47,23 @@ Public Class Form1
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
 
 
-        Dim MyStr As String = TextBox1.Text.Trim
+        Dim NetworkPath As String = TextBox1.Text.Trim
 
         ' Slashes are turned into backslashes before the trailing-backslash check, so "C:/pos"
         ' becomes "C:\pos\" and not "C:/pos\".
-        MyStr = CorrectNetworkPath(MyStr)
-        If MyStr.EndsWith("\") = False Then
-            MyStr += "\"
+        NetworkPath = CorrectNetworkPath(NetworkPath)
+        If NetworkPath.EndsWith("\") = False Then
+            NetworkPath += "\"
         End If
         ' A path is accepted only when pos.exe sits directly in that folder.
-        If My.Computer.FileSystem.FileExists(MyStr & "pos.exe") = True Then
+        If My.Computer.FileSystem.FileExists(NetworkPath & "pos.exe") = True Then
             Dim strPath As String = "newreal.ini"
 
             ' CreateText replaces any earlier newreal.ini, so only the latest path is kept.
             Using sw As StreamWriter = File.CreateText(strPath)
-                sw.WriteLine(MyStr)
+                sw.WriteLine(NetworkPath)
             End Using
-            Me.Text = MyStr
+            Me.Text = NetworkPath
             MsgBox("The Path that you entered was accepted. The path has been saved.")
             Application.Exit()
         Else
